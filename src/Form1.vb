@@ -10,8 +10,12 @@ Public Class Form1
         On Error Resume Next
         ' The fallbacks 2000 and 20 are used when a value is absent. They match the values set by
         ' RestoreDefaults.
-        ClosingTimeVS.Value = My.Computer.Registry.CurrentUser.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\ImmersiveShell", True).CreateSubKey("Switcher").GetValue("CloseDWellTimeout", 2000)
-        HeightVS.Value = My.Computer.Registry.CurrentUser.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\ImmersiveShell", True).CreateSubKey("Switcher").GetValue("MouseCloseThresholdPercent", 20)
+        Dim immersiveShell As Microsoft.Win32.RegistryKey = My.Computer.Registry.CurrentUser.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\ImmersiveShell", True)
+        Dim switcher As Microsoft.Win32.RegistryKey = immersiveShell.CreateSubKey("Switcher")
+        ClosingTimeVS.Value = switcher.GetValue("CloseDWellTimeout", 2000)
+        HeightVS.Value = switcher.GetValue("MouseCloseThresholdPercent", 20)
+        switcher.Close()
+        immersiveShell.Close()
         ClosingLabel.Text = ClosingTimeVS.Value & " ms"
         ' The slider holds the stored threshold, but the label shows the remaining distance to
         ' drag, so a stored 20 reads "80 %".
@@ -20,10 +24,14 @@ Public Class Form1
 
     Private Sub Apply_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Apply.Click
         On Error Resume Next
-        My.Computer.Registry.CurrentUser.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\ImmersiveShell", True).CreateSubKey("Switcher").SetValue("CloseDWellTimeout", ClosingTimeVS.Value, Microsoft.Win32.RegistryValueKind.DWord)
-        My.Computer.Registry.CurrentUser.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\ImmersiveShell", True).CreateSubKey("Switcher").SetValue("MouseCloseThresholdPercent", HeightVS.Value, Microsoft.Win32.RegistryValueKind.DWord)
+        Dim immersiveShell As Microsoft.Win32.RegistryKey = My.Computer.Registry.CurrentUser.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\ImmersiveShell", True)
+        Dim switcher As Microsoft.Win32.RegistryKey = immersiveShell.CreateSubKey("Switcher")
+        switcher.SetValue("CloseDWellTimeout", ClosingTimeVS.Value, Microsoft.Win32.RegistryValueKind.DWord)
+        switcher.SetValue("MouseCloseThresholdPercent", HeightVS.Value, Microsoft.Win32.RegistryValueKind.DWord)
         ' The same percent is written for both mouse and touch, so the two thresholds stay equal.
-        My.Computer.Registry.CurrentUser.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\ImmersiveShell", True).CreateSubKey("Switcher").SetValue("TouchCloseThresholdPercent", HeightVS.Value, Microsoft.Win32.RegistryValueKind.DWord)
+        switcher.SetValue("TouchCloseThresholdPercent", HeightVS.Value, Microsoft.Win32.RegistryValueKind.DWord)
+        switcher.Close()
+        immersiveShell.Close()
         ' The settings take effect only once the shell restarts.
         RestartExplorer()
         MsgBox("Successfully applied changes!", vbInformation)
